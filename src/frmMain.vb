@@ -12,7 +12,8 @@ Public Class frmMain
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Each selection mode below raises MaxSelectionCount before it sets a range, because
-        ' MonthCalendar will not select more days than this count allows.
+        ' MonthCalendar will not select more days than this count allows. It first shrinks the
+        ' selection to one day, because the count can't be set below the days already selected.
         mCalendar.MaxSelectionCount = 1
         mCalendar.MinDate = minDate
         mCalendar.MaxDate = maxDate
@@ -206,6 +207,7 @@ Public Class frmMain
         ElseIf (SerialNumber.tryParseSerial(mode, mDate)) Then
             ' A whole month is selected, from day 1 to DaysInMonth, so the limit must first cover
             ' that many days.
+            mCalendar.SelectionEnd = mCalendar.SelectionStart
             mCalendar.MaxSelectionCount = Date.DaysInMonth(mDate.Year, mDate.Month)
 
             mCalendar.SelectionStart = New Date(mDate.Year, mDate.Month, 1)
@@ -214,6 +216,7 @@ Public Class frmMain
             setModeLarge(False)
         ElseIf tryParseYear(mode, pYear) Then
 
+            mCalendar.SelectionEnd = mCalendar.SelectionStart
             mCalendar.MaxSelectionCount = 1
             mCalendar.SelectionStart = New Date(pYear, 1, 1)
             mCalendar.SelectionEnd = mCalendar.SelectionStart
@@ -224,12 +227,14 @@ Public Class frmMain
             Debug.Print("Mode year '{0}'", pYear)
             setModeLarge(True)
         ElseIf tryParseWeek(mode, newDate) Then
+            mCalendar.SelectionEnd = mCalendar.SelectionStart
             mCalendar.MaxSelectionCount = 7
             mCalendar.SelectionStart = newDate
             mCalendar.SelectionEnd = newDate.AddDays(7)
             Debug.Print("Mode week '{0}'", newDate.ToString("dd/MM/yyyy"))
             setModeLarge(False)
         ElseIf tryParseShortDate(mode, newDate) Then
+            mCalendar.SelectionEnd = mCalendar.SelectionStart
             mCalendar.MaxSelectionCount = Date.DaysInMonth(newDate.Year, newDate.Month)
 
             mCalendar.SelectionStart = New Date(newDate.Year, newDate.Month, 1)
@@ -237,6 +242,7 @@ Public Class frmMain
             debug.Print("Mode single short date: '{0}'", newDate.ToString("dd/MM/yyyy"))
             setModeLarge(False)
         ElseIf tryParseDate(mode, newDate) Then
+            mCalendar.SelectionEnd = mCalendar.SelectionStart
             mCalendar.MaxSelectionCount = 1
             mCalendar.SelectionStart = newDate
             mCalendar.SelectionEnd = newDate
