@@ -182,7 +182,8 @@ Public Class frmMain
             ' Stepping needs a single selected day, because it moves from SelectionStart alone.
             If mCalendar.SelectionStart.Date.Ticks = mCalendar.SelectionEnd.Date.Ticks Then
                 Select Case offset.mode
-                    Case "d", "day", "days"
+                    ' The pattern lets the unit be left out; a step such as +5 counts days.
+                    Case "d", "day", "days", ""
                         newDate = mCalendar.SelectionStart.AddDays(offset.direction * offset.quantity)
                     Case "m", "month", "months"
                         ' AddMonths clamps to the last valid day, so 31 January plus 1m gives 28
@@ -191,7 +192,12 @@ Public Class frmMain
                     Case "w", "week", "weeks"
                         newDate = mCalendar.SelectionStart.AddDays(offset.direction * offset.quantity * 7)
                     Case "y", "year", "years"
-                        newDate = mCalendar.SelectionStart.AddYears(offset.direction * offset.quantity)
+                        ' AddYears throws past year 9999; newDate then keeps its default, which the
+                        ' range check below rejects.
+                        Try
+                            newDate = mCalendar.SelectionStart.AddYears(offset.direction * offset.quantity)
+                        Catch ex As ArgumentOutOfRangeException
+                        End Try
                 End Select
 
                 ' Only the year is checked, against the same 1900-2099 range used by the parsers.
@@ -230,7 +236,9 @@ Public Class frmMain
             mCalendar.SelectionEnd = mCalendar.SelectionStart
             mCalendar.MaxSelectionCount = 7
             mCalendar.SelectionStart = newDate
-            mCalendar.SelectionEnd = newDate.AddDays(7)
+            ' The week ends on the day before the culture's first day of the week, so a week 1 that
+            ' starts mid-week keeps to its own days.
+            mCalendar.SelectionEnd = newDate.AddDays(6 - (7 + newDate.DayOfWeek - DateTimeFormatInfo.CurrentInfo.FirstDayOfWeek) Mod 7)
             Debug.Print("Mode week '{0}'", newDate.ToString("dd/MM/yyyy"))
             setModeLarge(False)
         ElseIf tryParseShortDate(mode, newDate) Then
@@ -334,7 +342,6 @@ Public Class frmMain
             curDate = curDate.AddDays(weekCounter - 1)
 
             If getWeekForDate(curDate) = week Then
-                curDate = curDate.AddDays(-1)
                 Return curDate
             End If
             weekCounter  += 1

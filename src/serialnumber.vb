@@ -66,7 +66,7 @@ Public Class SerialNumber
         serialNumber = serialNumber.ToUpper.Trim.Replace("-", String.Empty)
         ' Dashes are removed anywhere, then exactly 8 characters must remain. For example,
         ' "CREN-1234" passes.
-        Return Regex.IsMatch(serialNumber, "^[A-Z]{3}[A-NX]{1}[F0-9]{1}[0-9]{3}$")
+        Return Regex.IsMatch(serialNumber, "^[A-Z]{3}[A-FHJ-NX]{1}[F0-9]{1}[0-9]{3}$")
     End Function
 
     Private Shared Function clean(text As String) As String

@@ -163,7 +163,7 @@ Public Class JobTests
     End Sub
 
     <Fact> Public Sub BoundsWeeks()
-        Dim results = Typed("w0", "w53/2020", "w53/2021", "w45")
+        Dim results = Typed("w0", "w53/2020", "w53/2021", "w45", "w1/2020", "w1/1900")
         Assert.StartsWith("box Error showing calendar", results(0))
         Assert.Contains(Selected(#12/28/2020#, #1/3/2021#), results(1))
         Assert.StartsWith("box Error showing calendar", results(2))
@@ -171,6 +171,9 @@ Public Class JobTests
         Dim jan4 = New Date(If(Today.Month <= 3, Today.Year - 1, Today.Year), 1, 4)
         Dim monday = jan4.AddDays(44 * 7 - (CInt(jan4.DayOfWeek) + 6) Mod 7)
         Assert.Contains(Selected(monday, monday.AddDays(6)), results(3))
+        ' A week 1 that starts mid-week, and the first week of 1900, keep to their own days.
+        Assert.Contains(Selected(#1/1/2020#, #1/5/2020#), results(4))
+        Assert.Contains(Selected(#1/1/1900#, #1/7/1900#), results(5))
     End Sub
 
     <Fact> Public Sub BoundsTheMonthForm()
