@@ -110,7 +110,7 @@ Public Class frmMain
         Dim myMatch As Match = mPattern.Match(mode)
         If myMatch.Success Then
             Dim sDirection = myMatch.Groups("direction").ToString()
-            Dim iQuantity As String = Integer.Parse(myMatch.Groups("quantity").ToString())
+            Dim iQuantity As Integer = Integer.Parse(myMatch.Groups("quantity").ToString())
             Dim sMode = myMatch.Groups("mode").ToString()
 
             ' The sign is kept as +1 or -1, so every step below is direction times quantity.
@@ -129,8 +129,6 @@ Public Class frmMain
         Try
             Dim mText As String = My.Computer.Clipboard.GetText()
             mText = mText.ToLower().Trim()
-
-            Dim offset As OffsetInfo = New OffsetInfo()
 
             Dim mSerial As Date, iYear As Integer
             ' The parsers run in the same order as in setupCalendar, so clipboard text is accepted
@@ -444,13 +442,12 @@ Public Class frmMain
     End Function
 
     Private Function calculateTimeDifference(fromDate As DateTime) As String
-        Dim inFuture As Boolean = fromDate.Ticks > Date.Today.Ticks
         ' Both dates are midnight values, so TotalDays is a whole number. A selection three days
         ' ahead reads "in 3 days".
         Dim difference As TimeSpan = new TimeSpan(Math.Abs(Date.Today.Ticks - fromDate.Ticks))
 
         If fromDate.Ticks = Date.Today.Ticks Then
-            Return String.Format("today", difference.TotalDays)
+            Return "today"
         ElseIf fromDate.Ticks > Date.Today.Ticks Then
             Return String.Format("in {0} days", difference.TotalDays)
         Else
@@ -468,7 +465,6 @@ Public Class frmMain
         If selectionStart.Ticks <> selectionEnd.Ticks Then
             lblInformation.Text = String.Format(makePattern("{0:*} to {1:*} ({2})"), selectionStart, selectionEnd, calculateTimeDifference(selectionStart))
         Else
-            Dim difference As TimeSpan = New TimeSpan(Math.Abs(Date.Today.Ticks - selectionStart.Ticks))
             lblInformation.Text = String.Format(makePattern("{0:*} ({1})"), selectionStart, calculateTimeDifference(selectionStart))
         End If
 
