@@ -77,7 +77,7 @@ Public Class frmMain
             ' other value, such as 150 or 2100, is rejected.
             If iYear >= 0 AndAlso iYear < 100 Then
                 sYear = getAppropriateYear(iYear)
-            ElseIf iYear >= 1900 AndAlso iYear < 2100 Then
+            ElseIf iYear >= minDate.Year AndAlso iYear < maxDate.Year Then
                 sYear = iYear
             Else
                 Return False
@@ -273,7 +273,7 @@ Public Class frmMain
         ' depends on the culture's short date pattern.
         If IsDate(sDate) Then
             result = DateTime.Parse(sDate)
-            Return result.Year >= 1900 AndAlso result.Year < 2100
+            Return result.Year >= minDate.Year AndAlso result.Year < maxDate.Year
         End If
 
         Return False
