@@ -69,16 +69,16 @@ Public Class frmMain
         End If
     End Function
 
-    Private Function tryParseYear(sInput As String, ByRef sYear As Integer) As Boolean
+    Private Function tryParseYear(sInput As String, ByRef result As Integer) As Boolean
 
         Dim iYear As Integer
         If Integer.TryParse(sInput.Trim(), iYear) Then
             ' Two-digit years are expanded. Four-digit years must fall in 1900-2099, and every
             ' other value, such as 150 or 2100, is rejected.
             If iYear >= 0 AndAlso iYear < 100 Then
-                sYear = getAppropriateYear(iYear)
+                result = getAppropriateYear(iYear)
             ElseIf iYear >= minDate.Year AndAlso iYear < maxDate.Year Then
-                sYear = iYear
+                result = iYear
             Else
                 Return False
             End If
@@ -88,15 +88,15 @@ Public Class frmMain
         End If
     End Function
 
-    Private Function getAppropriateYear(sYear As Integer) As Integer
+    Private Function getAppropriateYear(twoDigitYear As Integer) As Integer
         ' Pivot rule: two-digit years up to ten past the current one go to the 2000s. In 2024,
         ' "34" gives 2034 and "35" gives 1935.
         Dim curYear As Integer = DateTime.Now.Year - 2000
 
-        If sYear <= curYear + 10 Then
-            Return 2000 + sYear
+        If twoDigitYear <= curYear + 10 Then
+            Return 2000 + twoDigitYear
         Else
-            Return 1900 + sYear
+            Return 1900 + twoDigitYear
         End If
     End Function
 
@@ -130,16 +130,16 @@ Public Class frmMain
             Dim mText As String = My.Computer.Clipboard.GetText()
             mText = mText.ToLower().Trim()
 
-            Dim mSerial As Date, iYear As Integer
+            Dim mDate As Date, iYear As Integer
             ' The parsers run in the same order as in setupCalendar, so clipboard text is accepted
             ' only in a form setupCalendar can show.
             If (
-                    SerialNumber.tryParseSerial(mText, mSerial) _
+                    SerialNumber.tryParseSerial(mText, mDate) _
                     OrElse tryParseYear(mText, iYear) _
-                    OrElse tryParseWeek(mText, mSerial) _
-                    OrElse tryParseShortDate(mText, mSerial) _
+                    OrElse tryParseWeek(mText, mDate) _
+                    OrElse tryParseShortDate(mText, mDate) _
                 ) _
-                OrElse tryParseDate(mText, mSerial) Then
+                OrElse tryParseDate(mText, mDate) Then
                 Return mText
             End If
 
@@ -331,18 +331,18 @@ Public Class frmMain
 
     Private Function getFirstDateInWeek(week As Integer, year As Integer) As Date
 
-        Dim weekCounter As Integer = 1
+        Dim dayCounter As Integer = 1
         Dim curDate As Date
         ' The loop tries each day from 1 January until it finds the week. The 366 bound covers
         ' leap years.
-        While weekCounter <= 366
+        While dayCounter <= 366
             curDate = New Date(year, 1, 1)
-            curDate = curDate.AddDays(weekCounter - 1)
+            curDate = curDate.AddDays(dayCounter - 1)
 
             If getWeekForDate(curDate) = week Then
                 Return curDate
             End If
-            weekCounter  += 1
+            dayCounter  += 1
         End While
 
         Return New Date(year, 1, 1)
