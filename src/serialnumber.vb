@@ -37,10 +37,10 @@ Public Class SerialNumber
 
             code_year = code_year.Replace("V", "W") 'bug fix for letter V changed to W
 
-            '5 part 1: check for special case of serial number lookup: exceptions to rules. serial number CRENX-FXXX to CRENA-FXXX
+            'check for special case of serial number lookup: exceptions to rules. serial number CRENX-FXXX to CRENA-FXXX
             If code_month = "X" Then code_month = "A" 'bug fix for letter X changed to A
 
-            '4 get the year based on FordEngineDateCode: (d-((d-b) modulus 21)) 'get year from code
+            'get the year based on FordEngineDateCode: (d-((d-b) modulus 21)) 'get year from code
             CurrentYear -= (21 - Array.IndexOf(YearCodes, code_year) + CurrentYear Mod 21) Mod 21
 
             'getting the month code from array
